@@ -1,0 +1,23 @@
+Public Class Form1Tests
+
+    <Fact>
+    Public Sub CreateBlockBuildsCentredBlockOnSecondPlane()
+        Dim output As New StringWriter
+        Using form As New Form1
+            form.Show()
+            Capture(output, Sub() EnterSizesAndClick(form, "50", "100", "25"))
+        End Using
+        Assert.Equal({"Part1: Boss-Extrude1 on Top Plane, 0.1 x 0.05 x 0.025 m"}, Lines(output))
+    End Sub
+
+    <Fact>
+    Public Sub SizeThatIsNoNumberFailsConversionAndMakesNoBlock()
+        Dim output As New StringWriter
+        Using form As New Form1
+            form.Show()
+            Assert.Throws(Of InvalidCastException)(Sub() Capture(output, Sub() EnterSizesAndClick(form, "50", "ten", "25")))
+        End Using
+        Assert.Empty(Lines(output))
+    End Sub
+
+End Class
