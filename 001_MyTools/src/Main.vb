@@ -93,6 +93,7 @@ Public Class Main
             Case 1
 				Dim f As New MyTools.Form1
 				f.ShowDialog()
+				f.Dispose()
         End Select
     End Sub
 
