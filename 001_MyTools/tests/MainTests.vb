@@ -7,21 +7,16 @@ Public Class MainTests
     Public Sub LoadAddsMenuWhoseItemOpensForm1ThatCreatesBlock()
         Dim host As New SldWorks
         Dim output As New StringWriter
-        ' The dialog is modal: a timer on its message loop fills it in and closes it.
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Application.OpenForms.OfType(Of Form1)().FirstOrDefault()
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   EnterSizesAndClick(dialog, "50", "100", "25")
-                                   dialog.Close()
-                               End Sub
-        timer.Start()
-        Capture(output, Sub()
-                            Assert.True(New Main().ConnectToSW(host, 1))
-                            Assert.True(host.PickMenuItem("Create Block@My Tools"))
-                        End Sub)
-        timer.Dispose()
+        ' The dialog is modal: it is filled in and closed while it waits.
+        Using WhenFormOpens(Function(f) TypeOf f Is Form1, Sub(dialog)
+                                                                EnterSizesAndClick(dialog, "50", "100", "25")
+                                                                dialog.Close()
+                                                            End Sub)
+            Capture(output, Sub()
+                                Assert.True(New Main().ConnectToSW(host, 1))
+                                Assert.True(host.PickMenuItem("Create Block@My Tools"))
+                            End Sub)
+        End Using
         Assert.Equal({"menu added: My Tools", "menu item added: Create Block@My Tools",
                       "Part1: Boss-Extrude1 on Top Plane, 0.1 x 0.05 x 0.025 m"}, Lines(output))
     End Sub

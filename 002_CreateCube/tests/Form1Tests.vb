@@ -14,21 +14,16 @@ Public Class Form1Tests
     Public Sub SizeThatIsNoNumberIsRefusedWithMessageAndMakesNoBlock()
         Dim output As New StringWriter
         Dim caption As String = Nothing
-        ' The message box is modal: a timer on its message loop closes it.
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) Not TypeOf f Is Form1)
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   caption = box.Text
-                                   box.Close()
-                               End Sub
-        Using form As New Form1
-            form.Show()
-            timer.Start()
-            Capture(output, Sub() EnterSizesAndClick(form, "50", "ten", "25"))
+        ' The message box is modal: it is closed while it waits.
+        Using WhenFormOpens(Function(f) Not TypeOf f Is Form1, Sub(box)
+                                                                    caption = box.Text
+                                                                    box.Close()
+                                                                End Sub)
+            Using form As New Form1
+                form.Show()
+                Capture(output, Sub() EnterSizesAndClick(form, "50", "ten", "25"))
+            End Using
         End Using
-        timer.Dispose()
         Assert.Equal("Create Cube", caption)
         Assert.Empty(Lines(output))
     End Sub

@@ -9,6 +9,20 @@ Module FormDriver
         CType(form.Controls.Find("cmdCreate", True)(0), Button).PerformClick()
     End Sub
 
+    ' Acts on the first open form that matches, from a timer on the message loop, so that a modal
+    ' dialog can be answered while it waits. The caller disposes the returned timer.
+    Function WhenFormOpens(ByVal match As Func(Of Form, Boolean), ByVal act As Action(Of Form)) As Timer
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(match)
+                                   If found Is Nothing Then Return
+                                   timer.Stop()
+                                   act(found)
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
     Sub Capture(ByVal output As StringWriter, ByVal action As Action)
         Dim previous = Console.Out
         Console.SetOut(output)
