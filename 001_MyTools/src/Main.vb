@@ -74,17 +74,17 @@ Public Class Main
 
     Private Sub CreateUI(ByVal Cookie As Integer)
         App.SetAddinCallbackInfo(0, Me, Cookie)
-        App.AddMenu(CInt(swDocumentTypes_e.swDocNONE), "My Tools", -1)
+        App.AddMenu(swDocumentTypes_e.swDocNONE, "My Tools", -1)
         ' "MenuCommands(1)" is a callback by name on the object passed to SetAddinCallbackInfo, so
         ' MenuCommands must stay public and keep this name.
-        App.AddMenuItem4(CInt(swDocumentTypes_e.swDocNONE), Cookie, "Create Block@My Tools", -1, "MenuCommands(1)", vbNullString, vbNullString, vbNullString)
+        App.AddMenuItem4(swDocumentTypes_e.swDocNONE, Cookie, "Create Block@My Tools", -1, "MenuCommands(1)", vbNullString, vbNullString, vbNullString)
     End Sub
 
     Private Sub RemoveUI()
         ' The item is removed before its parent menu, using the same path and callback strings it
         ' was added with.
-        App.RemoveMenu(CInt(swDocumentTypes_e.swDocNONE), "Create Block@My Tools", "MenuCommands(1)")
-		App.RemoveMenu(CInt(swDocumentTypes_e.swDocNONE), "My Tools", vbNullString)
+        App.RemoveMenu(swDocumentTypes_e.swDocNONE, "Create Block@My Tools", "MenuCommands(1)")
+		App.RemoveMenu(swDocumentTypes_e.swDocNONE, "My Tools", vbNullString)
     End Sub
 
     Public Sub MenuCommands(data As String)

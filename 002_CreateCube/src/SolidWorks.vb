@@ -41,7 +41,7 @@ Module SolidWorks
         Do While Not swFeat Is Nothing
 
             If swFeat.GetTypeName() = "RefPlane" Then
-                i = i + 1&
+                i = i + 1
                 If i = 2 Then
                     swFeat.Select(False)
                     Exit Do
@@ -58,7 +58,7 @@ Module SolidWorks
         ' gives x = 0.05.
         swPart.SketchManager.CreateCenterRectangle(0, 0, 0, myLength / 2, myHeight / 2, 0)
 
-        swPart.FeatureManager.FeatureExtrusion2(True, False, False, 0& _
+        swPart.FeatureManager.FeatureExtrusion2(True, False, False, 0 _
             , 0, myDepth, 0.01, False, False, False, False, 0, 0, False, False, False, False, True, True _
             , True, 0, 0, False)
 
