@@ -32,7 +32,7 @@ Public Class Main
 
         ' Releasing the COM reference and then collecting lets the host close without this add-in
         ' holding it.
-        Runtime.InteropServices.Marshal.ReleaseComObject(App)
+        Marshal.ReleaseComObject(App)
         _app = Nothing
 
         GC.Collect()
