@@ -17,7 +17,6 @@ Module SolidWorks
         Dim myHeight As Double
         Dim myLength As Double
         Dim myDepth As Double
-        Dim swModel As Global.SolidWorks.Interop.sldworks.ModelDoc2
         Dim part As String
         Dim swPart As Global.SolidWorks.Interop.sldworks.ModelDoc2
         Dim swFeat As Global.SolidWorks.Interop.sldworks.Feature
@@ -28,7 +27,6 @@ Module SolidWorks
         myLength = length / 1000
         myDepth = depth / 1000
 
-        swModel = swApp.ActiveDoc
         part = swApp.GetUserPreferenceStringValue(swUserPreferenceStringValue_e.swDefaultTemplatePart)
         swPart = swApp.NewDocument(part, 0, 0, 0)
 

@@ -10,19 +10,12 @@ Namespace sldworks
     Public Class SldWorks
         Private ReadOnly defaultPartTemplate As String = "Part.prtdot"
         Private parts As Integer
-        Private activeModel As ModelDoc2
         Private ReadOnly callbackObjects As New Dictionary(Of Integer, Object)
         Private ReadOnly menus As New List(Of String)
         ' "Item@Menu" path -> cookie and callback string
         Private ReadOnly menuItems As New Dictionary(Of String, KeyValuePair(Of Integer, String))
 
         Public Property Visible As Boolean
-
-        Public ReadOnly Property ActiveDoc As ModelDoc2
-            Get
-                Return activeModel
-            End Get
-        End Property
 
         Public Function GetUserPreferenceStringValue(ByVal UserPreference As Integer) As String
             If UserPreference = swconst.swUserPreferenceStringValue_e.swDefaultTemplatePart Then Return defaultPartTemplate
@@ -31,8 +24,7 @@ Namespace sldworks
 
         Public Function NewDocument(ByVal TemplateName As String, ByVal PaperSize As Integer, ByVal Width As Double, ByVal Height As Double) As ModelDoc2
             parts += 1
-            activeModel = New ModelDoc2("Part" & parts)
-            Return activeModel
+            Return New ModelDoc2("Part" & parts)
         End Function
 
         Public Sub SetAddinCallbackInfo(ByVal ModuleHandle As Integer, ByVal Callbacks As Object, ByVal Cookie As Integer)
