@@ -17,7 +17,7 @@ Module SolidWorks
         Dim myHeight As Double
         Dim myLength As Double
         Dim myDepth As Double
-        Dim part As String
+        Dim partTemplate As String
         Dim swPart As Global.SolidWorks.Interop.sldworks.ModelDoc2
         Dim swFeat As Global.SolidWorks.Interop.sldworks.Feature
         Dim i As Integer
@@ -27,8 +27,8 @@ Module SolidWorks
         myLength = length / 1000
         myDepth = depth / 1000
 
-        part = swApp.GetUserPreferenceStringValue(swUserPreferenceStringValue_e.swDefaultTemplatePart)
-        swPart = swApp.NewDocument(part, 0, 0, 0)
+        partTemplate = swApp.GetUserPreferenceStringValue(swUserPreferenceStringValue_e.swDefaultTemplatePart)
+        swPart = swApp.NewDocument(partTemplate, 0, 0, 0)
 
         swFeat = swPart.FirstFeature()
 
